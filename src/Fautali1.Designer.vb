@@ -1,0 +1,554 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Fautali1
+    Inherits System.Windows.Forms.Form
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla nell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Fautali1))
+        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.FlowLayoutPanel1 = New System.Windows.Forms.FlowLayoutPanel
+        Me.GRdichiarante = New System.Windows.Forms.GroupBox
+        Me.Tqualita = New System.Windows.Forms.TextBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.Tdatanascita = New System.Windows.Forms.DateTimePicker
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.Tprovnascita = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Tluogonascita = New System.Windows.Forms.TextBox
+        Me.Rfemminile = New System.Windows.Forms.RadioButton
+        Me.Label39 = New System.Windows.Forms.Label
+        Me.Rmaschile = New System.Windows.Forms.RadioButton
+        Me.Tprovresidenza = New System.Windows.Forms.TextBox
+        Me.Tnome = New System.Windows.Forms.TextBox
+        Me.Tcivico = New System.Windows.Forms.TextBox
+        Me.Label26 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Tresidenza = New System.Windows.Forms.TextBox
+        Me.Tcognome = New System.Windows.Forms.TextBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.Label23 = New System.Windows.Forms.Label
+        Me.Tindirizzo = New System.Windows.Forms.TextBox
+        Me.Tcodicefiscale = New System.Windows.Forms.TextBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.Label24 = New System.Windows.Forms.Label
+        Me.ToolStrip4 = New System.Windows.Forms.ToolStrip
+        Me.ToolStripSeparator15 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator
+        Me.Besporta = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
+        Me.Bconfigura = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.ListaAuTali1 = New System.Windows.Forms.ListView
+        Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader
+        Me.ListaAuTali2 = New System.Windows.Forms.ListView
+        Me.Dichiarante = New System.Windows.Forms.ColumnHeader
+        Me.Dichiarazione = New System.Windows.Forms.ColumnHeader
+        Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog
+        Me.Panel2.SuspendLayout()
+        Me.FlowLayoutPanel1.SuspendLayout()
+        Me.GRdichiarante.SuspendLayout()
+        Me.ToolStrip4.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Panel2
+        '
+        Me.Panel2.Controls.Add(Me.FlowLayoutPanel1)
+        Me.Panel2.Controls.Add(Me.ToolStrip4)
+        Me.Panel2.Location = New System.Drawing.Point(0, 0)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(652, 375)
+        Me.Panel2.TabIndex = 43
+        '
+        'FlowLayoutPanel1
+        '
+        Me.FlowLayoutPanel1.Controls.Add(Me.GRdichiarante)
+        Me.FlowLayoutPanel1.Location = New System.Drawing.Point(127, 3)
+        Me.FlowLayoutPanel1.Name = "FlowLayoutPanel1"
+        Me.FlowLayoutPanel1.Size = New System.Drawing.Size(504, 346)
+        Me.FlowLayoutPanel1.TabIndex = 46
+        '
+        'GRdichiarante
+        '
+        Me.GRdichiarante.Controls.Add(Me.Tqualita)
+        Me.GRdichiarante.Controls.Add(Me.Label7)
+        Me.GRdichiarante.Controls.Add(Me.Label6)
+        Me.GRdichiarante.Controls.Add(Me.Tdatanascita)
+        Me.GRdichiarante.Controls.Add(Me.Label4)
+        Me.GRdichiarante.Controls.Add(Me.Tprovnascita)
+        Me.GRdichiarante.Controls.Add(Me.Label1)
+        Me.GRdichiarante.Controls.Add(Me.Tluogonascita)
+        Me.GRdichiarante.Controls.Add(Me.Rfemminile)
+        Me.GRdichiarante.Controls.Add(Me.Label39)
+        Me.GRdichiarante.Controls.Add(Me.Rmaschile)
+        Me.GRdichiarante.Controls.Add(Me.Tprovresidenza)
+        Me.GRdichiarante.Controls.Add(Me.Tnome)
+        Me.GRdichiarante.Controls.Add(Me.Tcivico)
+        Me.GRdichiarante.Controls.Add(Me.Label26)
+        Me.GRdichiarante.Controls.Add(Me.Label2)
+        Me.GRdichiarante.Controls.Add(Me.Tresidenza)
+        Me.GRdichiarante.Controls.Add(Me.Tcognome)
+        Me.GRdichiarante.Controls.Add(Me.Label5)
+        Me.GRdichiarante.Controls.Add(Me.Label23)
+        Me.GRdichiarante.Controls.Add(Me.Tindirizzo)
+        Me.GRdichiarante.Controls.Add(Me.Tcodicefiscale)
+        Me.GRdichiarante.Controls.Add(Me.Label3)
+        Me.GRdichiarante.Controls.Add(Me.Label24)
+        Me.GRdichiarante.Location = New System.Drawing.Point(3, 3)
+        Me.GRdichiarante.Name = "GRdichiarante"
+        Me.GRdichiarante.Size = New System.Drawing.Size(484, 321)
+        Me.GRdichiarante.TabIndex = 2
+        Me.GRdichiarante.TabStop = False
+        Me.GRdichiarante.Text = "Il sottoscritto dichiarante:"
+        '
+        'Tqualita
+        '
+        Me.Tqualita.BackColor = System.Drawing.SystemColors.Window
+        Me.Tqualita.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tqualita.Location = New System.Drawing.Point(75, 240)
+        Me.Tqualita.Name = "Tqualita"
+        Me.Tqualita.Size = New System.Drawing.Size(393, 21)
+        Me.Tqualita.TabIndex = 12
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Location = New System.Drawing.Point(6, 245)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(63, 13)
+        Me.Label7.TabIndex = 65
+        Me.Label7.Text = "in qualit" & Global.Microsoft.VisualBasic.ChrW(224) & " di:"
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Location = New System.Drawing.Point(29, 128)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(40, 13)
+        Me.Label6.TabIndex = 63
+        Me.Label6.Text = "Nato il:"
+        '
+        'Tdatanascita
+        '
+        Me.Tdatanascita.CustomFormat = "dd/MM/yyyy"
+        Me.Tdatanascita.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.Tdatanascita.Location = New System.Drawing.Point(75, 122)
+        Me.Tdatanascita.Name = "Tdatanascita"
+        Me.Tdatanascita.Size = New System.Drawing.Size(106, 20)
+        Me.Tdatanascita.TabIndex = 6
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(288, 100)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(32, 13)
+        Me.Label4.TabIndex = 61
+        Me.Label4.Text = "Prov."
+        '
+        'Tprovnascita
+        '
+        Me.Tprovnascita.BackColor = System.Drawing.SystemColors.Window
+        Me.Tprovnascita.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tprovnascita.Location = New System.Drawing.Point(326, 95)
+        Me.Tprovnascita.Name = "Tprovnascita"
+        Me.Tprovnascita.Size = New System.Drawing.Size(42, 21)
+        Me.Tprovnascita.TabIndex = 3
+        Me.Tprovnascita.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(27, 100)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(42, 13)
+        Me.Label1.TabIndex = 59
+        Me.Label1.Text = "Nato a:"
+        '
+        'Tluogonascita
+        '
+        Me.Tluogonascita.BackColor = System.Drawing.SystemColors.Window
+        Me.Tluogonascita.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tluogonascita.Location = New System.Drawing.Point(75, 95)
+        Me.Tluogonascita.Name = "Tluogonascita"
+        Me.Tluogonascita.Size = New System.Drawing.Size(207, 21)
+        Me.Tluogonascita.TabIndex = 2
+        '
+        'Rfemminile
+        '
+        Me.Rfemminile.AutoSize = True
+        Me.Rfemminile.Location = New System.Drawing.Point(437, 96)
+        Me.Rfemminile.Name = "Rfemminile"
+        Me.Rfemminile.Size = New System.Drawing.Size(31, 17)
+        Me.Rfemminile.TabIndex = 5
+        Me.Rfemminile.Text = "F"
+        Me.Rfemminile.UseVisualStyleBackColor = True
+        '
+        'Label39
+        '
+        Me.Label39.AutoSize = True
+        Me.Label39.Location = New System.Drawing.Point(288, 154)
+        Me.Label39.Name = "Label39"
+        Me.Label39.Size = New System.Drawing.Size(32, 13)
+        Me.Label39.TabIndex = 55
+        Me.Label39.Text = "Prov."
+        '
+        'Rmaschile
+        '
+        Me.Rmaschile.AutoSize = True
+        Me.Rmaschile.Checked = True
+        Me.Rmaschile.Location = New System.Drawing.Point(397, 96)
+        Me.Rmaschile.Name = "Rmaschile"
+        Me.Rmaschile.Size = New System.Drawing.Size(34, 17)
+        Me.Rmaschile.TabIndex = 4
+        Me.Rmaschile.TabStop = True
+        Me.Rmaschile.Text = "M"
+        Me.Rmaschile.UseVisualStyleBackColor = True
+        '
+        'Tprovresidenza
+        '
+        Me.Tprovresidenza.BackColor = System.Drawing.SystemColors.Window
+        Me.Tprovresidenza.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tprovresidenza.Location = New System.Drawing.Point(326, 149)
+        Me.Tprovresidenza.Name = "Tprovresidenza"
+        Me.Tprovresidenza.Size = New System.Drawing.Size(42, 21)
+        Me.Tprovresidenza.TabIndex = 9
+        Me.Tprovresidenza.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'Tnome
+        '
+        Me.Tnome.BackColor = System.Drawing.SystemColors.Window
+        Me.Tnome.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tnome.Location = New System.Drawing.Point(288, 68)
+        Me.Tnome.Name = "Tnome"
+        Me.Tnome.Size = New System.Drawing.Size(180, 21)
+        Me.Tnome.TabIndex = 1
+        '
+        'Tcivico
+        '
+        Me.Tcivico.BackColor = System.Drawing.SystemColors.Window
+        Me.Tcivico.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tcivico.Location = New System.Drawing.Point(419, 176)
+        Me.Tcivico.Name = "Tcivico"
+        Me.Tcivico.Size = New System.Drawing.Size(49, 21)
+        Me.Tcivico.TabIndex = 11
+        Me.Tcivico.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'Label26
+        '
+        Me.Label26.AutoSize = True
+        Me.Label26.Location = New System.Drawing.Point(2, 154)
+        Me.Label26.Name = "Label26"
+        Me.Label26.Size = New System.Drawing.Size(67, 13)
+        Me.Label26.TabIndex = 25
+        Me.Label26.Text = "Residente a:"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(14, 73)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(55, 13)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "Cognome:"
+        '
+        'Tresidenza
+        '
+        Me.Tresidenza.BackColor = System.Drawing.SystemColors.Window
+        Me.Tresidenza.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tresidenza.Location = New System.Drawing.Point(75, 149)
+        Me.Tresidenza.Name = "Tresidenza"
+        Me.Tresidenza.Size = New System.Drawing.Size(207, 21)
+        Me.Tresidenza.TabIndex = 8
+        '
+        'Tcognome
+        '
+        Me.Tcognome.BackColor = System.Drawing.SystemColors.Window
+        Me.Tcognome.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tcognome.Location = New System.Drawing.Point(75, 68)
+        Me.Tcognome.Name = "Tcognome"
+        Me.Tcognome.Size = New System.Drawing.Size(163, 21)
+        Me.Tcognome.TabIndex = 0
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(206, 127)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(76, 13)
+        Me.Label5.TabIndex = 9
+        Me.Label5.Text = "Codice fiscale:"
+        '
+        'Label23
+        '
+        Me.Label23.AutoSize = True
+        Me.Label23.Location = New System.Drawing.Point(374, 181)
+        Me.Label23.Name = "Label23"
+        Me.Label23.Size = New System.Drawing.Size(39, 13)
+        Me.Label23.TabIndex = 31
+        Me.Label23.Text = "Civico:"
+        '
+        'Tindirizzo
+        '
+        Me.Tindirizzo.BackColor = System.Drawing.SystemColors.Window
+        Me.Tindirizzo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tindirizzo.Location = New System.Drawing.Point(75, 176)
+        Me.Tindirizzo.Name = "Tindirizzo"
+        Me.Tindirizzo.Size = New System.Drawing.Size(293, 21)
+        Me.Tindirizzo.TabIndex = 10
+        '
+        'Tcodicefiscale
+        '
+        Me.Tcodicefiscale.BackColor = System.Drawing.SystemColors.Window
+        Me.Tcodicefiscale.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tcodicefiscale.Location = New System.Drawing.Point(288, 122)
+        Me.Tcodicefiscale.Name = "Tcodicefiscale"
+        Me.Tcodicefiscale.Size = New System.Drawing.Size(180, 21)
+        Me.Tcodicefiscale.TabIndex = 7
+        Me.Tcodicefiscale.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(244, 73)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(38, 13)
+        Me.Label3.TabIndex = 5
+        Me.Label3.Text = "Nome:"
+        '
+        'Label24
+        '
+        Me.Label24.AutoSize = True
+        Me.Label24.Location = New System.Drawing.Point(21, 181)
+        Me.Label24.Name = "Label24"
+        Me.Label24.Size = New System.Drawing.Size(48, 13)
+        Me.Label24.TabIndex = 29
+        Me.Label24.Text = "Indirizzo:"
+        '
+        'ToolStrip4
+        '
+        Me.ToolStrip4.AutoSize = False
+        Me.ToolStrip4.BackColor = System.Drawing.SystemColors.Control
+        Me.ToolStrip4.Dock = System.Windows.Forms.DockStyle.Left
+        Me.ToolStrip4.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.ToolStrip4.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripSeparator15, Me.ToolStripLabel1, Me.ToolStripSeparator3, Me.ToolStripSeparator14, Me.Besporta, Me.ToolStripSeparator1, Me.Bconfigura, Me.ToolStripSeparator4})
+        Me.ToolStrip4.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip4.Name = "ToolStrip4"
+        Me.ToolStrip4.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
+        Me.ToolStrip4.Size = New System.Drawing.Size(124, 375)
+        Me.ToolStrip4.TabIndex = 45
+        Me.ToolStrip4.Text = "ToolStrip4"
+        '
+        'ToolStripSeparator15
+        '
+        Me.ToolStripSeparator15.Margin = New System.Windows.Forms.Padding(0, 20, 0, 0)
+        Me.ToolStripSeparator15.Name = "ToolStripSeparator15"
+        Me.ToolStripSeparator15.Size = New System.Drawing.Size(122, 6)
+        '
+        'ToolStripLabel1
+        '
+        Me.ToolStripLabel1.Name = "ToolStripLabel1"
+        Me.ToolStripLabel1.Size = New System.Drawing.Size(122, 15)
+        Me.ToolStripLabel1.Text = "Dichiarante - "
+        Me.ToolStripLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'ToolStripSeparator3
+        '
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        Me.ToolStripSeparator3.Size = New System.Drawing.Size(122, 6)
+        '
+        'ToolStripSeparator14
+        '
+        Me.ToolStripSeparator14.Margin = New System.Windows.Forms.Padding(0, 128, 0, 0)
+        Me.ToolStripSeparator14.Name = "ToolStripSeparator14"
+        Me.ToolStripSeparator14.Size = New System.Drawing.Size(122, 6)
+        '
+        'Besporta
+        '
+        Me.Besporta.Image = My.Resources.Resources.importa1
+        Me.Besporta.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Besporta.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.Besporta.Margin = New System.Windows.Forms.Padding(5, 1, 0, 2)
+        Me.Besporta.Name = "Besporta"
+        Me.Besporta.Size = New System.Drawing.Size(117, 20)
+        Me.Besporta.Text = "Esporta"
+        Me.Besporta.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(122, 6)
+        '
+        'Bconfigura
+        '
+        Me.Bconfigura.Image = My.Resources.Resources.configura1
+        Me.Bconfigura.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Bconfigura.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.Bconfigura.Margin = New System.Windows.Forms.Padding(5, 85, 0, 2)
+        Me.Bconfigura.Name = "Bconfigura"
+        Me.Bconfigura.Size = New System.Drawing.Size(117, 20)
+        Me.Bconfigura.Text = "Configura"
+        Me.Bconfigura.TextImageRelation = System.Windows.Forms.TextImageRelation.Overlay
+        '
+        'ToolStripSeparator4
+        '
+        Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
+        Me.ToolStripSeparator4.Size = New System.Drawing.Size(122, 6)
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.ListaAuTali1)
+        Me.Panel1.Controls.Add(Me.ListaAuTali2)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel1.Location = New System.Drawing.Point(0, 381)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(624, 224)
+        Me.Panel1.TabIndex = 45
+        '
+        'ListaAuTali1
+        '
+        Me.ListaAuTali1.Activation = System.Windows.Forms.ItemActivation.OneClick
+        Me.ListaAuTali1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.ListaAuTali1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1})
+        Me.ListaAuTali1.FullRowSelect = True
+        Me.ListaAuTali1.GridLines = True
+        Me.ListaAuTali1.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
+        Me.ListaAuTali1.HideSelection = False
+        Me.ListaAuTali1.Location = New System.Drawing.Point(12, 3)
+        Me.ListaAuTali1.MultiSelect = False
+        Me.ListaAuTali1.Name = "ListaAuTali1"
+        Me.ListaAuTali1.Size = New System.Drawing.Size(212, 209)
+        Me.ListaAuTali1.TabIndex = 44
+        Me.ListaAuTali1.UseCompatibleStateImageBehavior = False
+        Me.ListaAuTali1.View = System.Windows.Forms.View.Details
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Text = "   Cartelle di lavoro su AuTali"
+        Me.ColumnHeader1.Width = 258
+        '
+        'ListaAuTali2
+        '
+        Me.ListaAuTali2.Activation = System.Windows.Forms.ItemActivation.OneClick
+        Me.ListaAuTali2.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ListaAuTali2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.ListaAuTali2.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.Dichiarante, Me.Dichiarazione})
+        Me.ListaAuTali2.FullRowSelect = True
+        Me.ListaAuTali2.GridLines = True
+        Me.ListaAuTali2.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
+        Me.ListaAuTali2.HideSelection = False
+        Me.ListaAuTali2.Location = New System.Drawing.Point(230, 3)
+        Me.ListaAuTali2.MultiSelect = False
+        Me.ListaAuTali2.Name = "ListaAuTali2"
+        Me.ListaAuTali2.Size = New System.Drawing.Size(384, 209)
+        Me.ListaAuTali2.TabIndex = 43
+        Me.ListaAuTali2.UseCompatibleStateImageBehavior = False
+        Me.ListaAuTali2.View = System.Windows.Forms.View.Details
+        '
+        'Dichiarante
+        '
+        Me.Dichiarante.Text = "            Cognome e Nome"
+        Me.Dichiarante.Width = 200
+        '
+        'Dichiarazione
+        '
+        Me.Dichiarazione.Text = "       Codice Fiscale"
+        Me.Dichiarazione.Width = 229
+        '
+        'FolderBrowserDialog1
+        '
+        Me.FolderBrowserDialog1.Description = "Seleziona la cartella di installazione di AuTali"
+        Me.FolderBrowserDialog1.SelectedPath = "C:\ProgSuccessioni\AuTali"
+        Me.FolderBrowserDialog1.ShowNewFolderButton = False
+        '
+        'Fautali1
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(624, 605)
+        Me.Controls.Add(Me.Panel1)
+        Me.Controls.Add(Me.Panel2)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "Fautali1"
+        Me.ShowInTaskbar = False
+        Me.Text = "Fautali1"
+        Me.Panel2.ResumeLayout(False)
+        Me.FlowLayoutPanel1.ResumeLayout(False)
+        Me.GRdichiarante.ResumeLayout(False)
+        Me.GRdichiarante.PerformLayout()
+        Me.ToolStrip4.ResumeLayout(False)
+        Me.ToolStrip4.PerformLayout()
+        Me.Panel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents GRdichiarante As System.Windows.Forms.GroupBox
+    Friend WithEvents Tqualita As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Tdatanascita As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Tprovnascita As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Tluogonascita As System.Windows.Forms.TextBox
+    Friend WithEvents Rfemminile As System.Windows.Forms.RadioButton
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Rmaschile As System.Windows.Forms.RadioButton
+    Friend WithEvents Tprovresidenza As System.Windows.Forms.TextBox
+    Friend WithEvents Tnome As System.Windows.Forms.TextBox
+    Friend WithEvents Tcivico As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Tresidenza As System.Windows.Forms.TextBox
+    Friend WithEvents Tcognome As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Tindirizzo As System.Windows.Forms.TextBox
+    Friend WithEvents Tcodicefiscale As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip4 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Besporta As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents ListaAuTali2 As System.Windows.Forms.ListView
+    Friend WithEvents Dichiarante As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Dichiarazione As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ListaAuTali1 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents Bconfigura As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+End Class
