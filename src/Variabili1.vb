@@ -34,7 +34,9 @@ Module Variabili1
     Public TipoDataBase As String          ' Il valore della variabile definisce il tipo di database da utilizzare
     Public NumeroRecord As Integer          ' conta il numero di records nel database
     Public ContatoreRecord As Integer       ' conta il record che si sta elaborando
-    Public PercoArch As String              ' definisce la cartella dove si mantengono i files xml
+    Public PercoProg As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(Path.DirectorySeparatorChar)   ' cartella del programma
+    Public PercoArch As String = PercoProg & Path.DirectorySeparatorChar & "Archivio" & Path.DirectorySeparatorChar   ' definisce la cartella dove si mantengono i files xml
+    Public FileAperto As Boolean            ' vero quando l'archivio ha aperto un file
     ''' <summary>
     ''' Filled by costruiscielenco with full paths of .xml files. Indices 0 to 999 give 1000 slots.
     ''' </summary>

@@ -353,21 +353,18 @@ Partial Class Favvio1
         '
         'ToolStripLabel1
         '
-        Me.ToolStripLabel1.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.ToolStripLabel1.AutoSize = False
         Me.ToolStripLabel1.Name = "ToolStripLabel1"
         Me.ToolStripLabel1.Size = New System.Drawing.Size(155, 25)
         '
         'ToolStripSeparator11
         '
-        Me.ToolStripSeparator11.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.ToolStripSeparator11.Margin = New System.Windows.Forms.Padding(10, 0, 0, 0)
         Me.ToolStripSeparator11.Name = "ToolStripSeparator11"
         Me.ToolStripSeparator11.Size = New System.Drawing.Size(145, 6)
         '
         'Bhelp
         '
-        Me.Bhelp.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.Bhelp.Image = My.Resources.Resources.help1
         Me.Bhelp.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Bhelp.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -379,7 +376,6 @@ Partial Class Favvio1
         '
         'Binfo
         '
-        Me.Binfo.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.Binfo.Image = My.Resources.Resources.info1
         Me.Binfo.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Binfo.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -391,21 +387,18 @@ Partial Class Favvio1
         '
         'ToolStripSeparator4
         '
-        Me.ToolStripSeparator4.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.ToolStripSeparator4.Margin = New System.Windows.Forms.Padding(10, 0, 0, 0)
         Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
         Me.ToolStripSeparator4.Size = New System.Drawing.Size(145, 6)
         '
         'ToolStripSeparator2
         '
-        Me.ToolStripSeparator2.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.ToolStripSeparator2.Margin = New System.Windows.Forms.Padding(10, 0, 0, 100)
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
         Me.ToolStripSeparator2.Size = New System.Drawing.Size(145, 6)
         '
         'Besci
         '
-        Me.Besci.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.Besci.Image = My.Resources.Resources.esci1
         Me.Besci.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.Besci.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -417,7 +410,6 @@ Partial Class Favvio1
         '
         'ToolStripSeparator9
         '
-        Me.ToolStripSeparator9.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.ToolStripSeparator9.Margin = New System.Windows.Forms.Padding(10, 0, 0, 0)
         Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
         Me.ToolStripSeparator9.Size = New System.Drawing.Size(145, 6)

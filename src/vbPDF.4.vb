@@ -21,7 +21,7 @@ Partial Friend Class vbPDF
 		Select Case (Style And 3)
 			' The normal style keeps BaseFont exactly as the caller set it; only the widths are
 			' filled in.
-			Case pdfFontStyle.pdfNormal
+			Case pdfFontStyle.pdfFontNormal
 				' An upper bound of 255 gives 256 elements, indexed 0 to 255, one per single-byte
 				' character code. The copy loop at the end depends on exactly this range.
 				ReDim lpWidths(255)
@@ -289,7 +289,7 @@ Partial Friend Class vbPDF
 				lpWidths(255) = 500
 			' The bold and bold-italic cases load identical widths. They differ only in the suffix
 			' added to BaseFont.
-			Case pdfFontStyle.pdfBold
+			Case pdfFontStyle.pdfFontBold
 				
 				' This appends to whatever BaseFont already holds. The base name must be set
 				' before this runs, and the routine must run only once per slot, or the suffix is
@@ -552,7 +552,7 @@ Partial Friend Class vbPDF
 				lpWidths(253) = 277
 				lpWidths(254) = 556
 				lpWidths(255) = 556
-			Case pdfFontStyle.pdfItalic
+			Case pdfFontStyle.pdfFontItalic
 				' Apart from codes 0 to 31 (259 here, 272 in the normal table), this table matches
 				' the normal table entry for entry. A width change for a printable character
 				' therefore belongs in both tables.
@@ -817,7 +817,7 @@ Partial Friend Class vbPDF
 			' This case matches only when the masked style equals the sum of the two flags. Both
 			' flags must therefore fall within the bits kept by And 3, or this branch can never be
 			' reached.
-			Case pdfFontStyle.pdfBold + pdfFontStyle.pdfItalic
+			Case pdfFontStyle.pdfFontBold + pdfFontStyle.pdfFontItalic
 				' This table matches the bold table entry for entry, including 311 for codes 0 to
 				' 31. Keep the two tables in step when editing either one.
 				aFONT(mvarFONTCount).BaseFont = aFONT(mvarFONTCount).BaseFont & ",BoldItalic"
