@@ -560,9 +560,19 @@ Module FileDati1
             PrintLine(1, progXml)    ' Write string to file.
             FileClose(1)
             '
-            System.Diagnostics.Process.Start(FileStampa)
+            ApriConIlDesktop(FileStampa)
         End If
         '
+    End Sub
+
+    ' Hands a file or a web address to the desktop. Mono's shell execute does not reach the
+    ' desktop's opener, so on Linux xdg-open is called by name.
+    Public Sub ApriConIlDesktop(ByVal percorso As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", Chr(34) & percorso & Chr(34))
+        Else
+            System.Diagnostics.Process.Start(percorso)
+        End If
     End Sub
 #End Region
 

@@ -13,6 +13,6 @@ Public Class Finfo1
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Opens the default browser through the shell; any exception from it goes uncaught here.
-        System.Diagnostics.Process.Start("http://www.softworks.example")
+        ApriConIlDesktop("http://www.softworks.example")
     End Sub
 End Class

@@ -302,6 +302,6 @@ Public Class Favvio1
 
 
     Private Sub Bhelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Bhelp.Click
-        System.Diagnostics.Process.Start("http://www.autocertificazioni.example/valvinex")
+        ApriConIlDesktop("http://www.autocertificazioni.example/valvinex")
     End Sub
 End Class

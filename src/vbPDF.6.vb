@@ -89,7 +89,7 @@ Partial Friend Class vbPDF
   Public Sub DrawImage(ByVal FileName As String, ByVal X As Single, ByVal Y As Single, ByVal Width As Single, ByVal Height As Single, Optional ByVal Opacity As Single = 1, Optional ByVal ImageName As String = "")
     'The picture goes in as JPEG; a Height or Width of 0 keeps its proportions
     Dim img As New ImageData
-    Using bmp As Image = Image.FromFile(FileName), ms As New MemoryStream
+    Using bmp As New Bitmap(FileName), ms As New MemoryStream
       bmp.Save(ms, Imaging.ImageFormat.Jpeg)
       img.Data = ms.ToArray()
     End Using
@@ -214,7 +214,13 @@ Partial Friend Class vbPDF
 
   Public Sub OpenDoc()
     'Opens the written file in the desktop's viewer
-    Process.Start(mvarFileName.Replace("\"c, Path.DirectorySeparatorChar))
+    'Mono's shell execute does not reach the desktop's opener, so on Linux xdg-open is called by name
+    Dim doc As String = mvarFileName.Replace("\"c, Path.DirectorySeparatorChar)
+    If Environment.OSVersion.Platform = PlatformID.Unix Then
+      Process.Start("xdg-open", Chr(34) & doc & Chr(34))
+    Else
+      Process.Start(doc)
+    End If
   End Sub
 #End Region
 
