@@ -23,11 +23,13 @@ Public Module Ambiente
     Public Sub SuUI(ByVal corpo As Action)
         Dim errore As Exception = Nothing
         Dim t As New Thread(Sub()
+                                ErroreUI = Nothing
                                 Try
                                     corpo()
                                 Catch ex As Exception
                                     errore = ex
                                 Finally
+                                    If ErroreUI IsNot Nothing Then errore = ErroreUI
                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                         f.Dispose()
                                     Next
@@ -35,9 +37,12 @@ Public Module Ambiente
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
-        If Not t.Join(120000) Then Throw New TimeoutException("the UI thread did not finish")
+        If Not t.Join(60000) Then Throw New TimeoutException("the UI thread did not finish")
         If errore IsNot Nothing Then Throw New Exception(errore.Message, errore)
     End Sub
+
+    ''' <summary>The first failure inside an answer; the modal windows are then thrown away.</summary>
+    Public ErroreUI As Exception
 
     ''' <summary>The main window as the program starts it.</summary>
     Public Function Avvia() As Favvio1
@@ -52,15 +57,21 @@ Public Module Ambiente
     ''' </summary>
     Public Sub Rispondi(ByVal ParamArray azioni() As Action(Of Form))
         Dim coda As New Queue(Of Action(Of Form))(azioni)
-        Dim viste As New HashSet(Of Form)
+        Dim viste As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)().Where(Function(v) v.Modal AndAlso v.Visible))
         Dim t As New System.Windows.Forms.Timer With {.Interval = 150}
         AddHandler t.Tick, Sub()
                                viste.RemoveWhere(Function(v) Not v.Visible)
-                               If coda.Count = 0 Then t.Stop() : Return
+                               If coda.Count = 0 And ErroreUI Is Nothing Then t.Stop() : Return
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Modal AndAlso f.Visible AndAlso Not viste.Contains(f) Then
+                                   If f.Modal AndAlso f.Visible AndAlso ErroreUI IsNot Nothing Then
+                                       f.Dispose()
+                                   ElseIf f.Modal AndAlso f.Visible AndAlso Not viste.Contains(f) Then
                                        viste.Add(f)
-                                       coda.Dequeue()(f)
+                                       Try
+                                           coda.Dequeue()(f)
+                                       Catch ex As Exception
+                                           If ErroreUI Is Nothing Then ErroreUI = ex
+                                       End Try
                                        Exit For
                                    End If
                                Next
@@ -75,6 +86,26 @@ Public Module Ambiente
                    If b Is Nothing AndAlso risultato = DialogResult.OK AndAlso TypeOf f.AcceptButton Is Button Then b = f.AcceptButton
                    If b IsNot Nothing Then b.PerformClick() Else f.DialogResult = risultato
                End Sub
+    End Function
+
+    ''' <summary>Presses the button with this text.</summary>
+    Public Function PremiTesto(ByVal testo As String) As Action(Of Form)
+        Return Sub(f As Form) Controlli(f).OfType(Of Button)().First(Function(x) x.Text = testo).PerformClick()
+    End Function
+
+    ''' <summary>Nuovo, the message answered and the edit window closed: a declaration is open.</summary>
+    Public Sub ApriNuova(ByVal f As Favvio1)
+        Rispondi(Premi(DialogResult.OK), Chiudi())
+        f.Mnuovo.PerformClick()
+    End Sub
+
+    ''' <summary>The folder of the checkout, where stubs/ is.</summary>
+    Public Function Radice() As String
+        Dim d As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until Directory.Exists(Path.Combine(d.FullName, "stubs"))
+            d = d.Parent
+        Loop
+        Return d.FullName
     End Function
 
     ''' <summary>Closes the window with its own close box, as a user would.</summary>
