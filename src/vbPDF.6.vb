@@ -305,7 +305,6 @@ Partial Friend Class vbPDF
     s &= zzFSng(Math.Cos(a)) & " " & zzFSng(Math.Sin(a)) & " " & zzFSng(-Math.Sin(a)) & " " & zzFSng(Math.Cos(a)) & " " & zzFSng(px) & " " & zzFSng(py) & " Tm <" & zzHex(Latin1.GetString(bytes)) & "> Tj ET"
     zzAddData(s)
     If LineFeed Then
-      mvarCurrX = 0
       mvarCurrY += mvarFontSize * aFONT(mvarFontIndex).Height / 1000
     Else
       mvarCurrX += (dx + tw) * mvarKUnit

@@ -257,15 +257,15 @@ Partial Friend Class vbPDF
         lMD5 = zzMD5(lMD5)
       Next
       lNky = zzVBLeft(lMD5, 16)
-      bPc = zzToRC4(lNky, System.Text.Encoding.GetEncoding(1252).GetBytes(UserPwd), 0)
+      bPc = zzToRC4(lNky, Latin1.GetBytes(UserPwd), 0)
       For ET = 1 To 19
         lpd = String.Empty
         For i = 1 To 16
-          lpd = lpd & Convert.ToChar(Asc(zzVBMid(lNky, i, 1)) Xor ET)
+          lpd = lpd & Convert.ToChar(AscW(zzVBMid(lNky, i, 1)) Xor ET)
         Next i
         bPc = zzToRC4(lpd, bPc, 0)
       Next ET
-      mvarOValue = System.Text.Encoding.Default.GetString(bPc)
+      mvarOValue = Latin1.GetString(bPc)
       'Generate the U value
       lMD5 = zzMD5(UserPwd & mvarOValue & Convert.ToChar(lUkey) & Convert.ToChar(d2) & Convert.ToChar(255) & Convert.ToChar(255) & mvarFileID)
       For ET = 1 To 50
@@ -273,15 +273,15 @@ Partial Friend Class vbPDF
       Next
       lNky = zzVBLeft(lMD5, 16)
       lMD5 = zzVBLeft(zzMD5(lPKey & mvarFileID), 16)
-      bPc = zzToRC4(lNky, System.Text.Encoding.GetEncoding(1252).GetBytes(lMD5), 0)
+      bPc = zzToRC4(lNky, Latin1.GetBytes(lMD5), 0)
       For ET = 1 To 19
         lpd = String.Empty
         For i = 1 To 16
-          lpd = lpd & Convert.ToChar(Asc(lNky.Substring(i - 1, 1)) Xor ET)
+          lpd = lpd & Convert.ToChar(AscW(lNky.Substring(i - 1, 1)) Xor ET)
         Next i
         bPc = zzToRC4(lpd, bPc, 0)
       Next ET
-      mvarUValue = zzVBLeft(System.Text.Encoding.Default.GetString(bPc) & String.Empty.PadLeft(16), 32)
+      mvarUValue = zzVBLeft(Latin1.GetString(bPc) & String.Empty.PadLeft(16), 32)
       'Set The Encryption Key
       mvarEncryptionKey = zzMD5(UserPwd & mvarOValue & Convert.ToChar(lUkey) & Convert.ToChar(d2) & Convert.ToChar(255) & Convert.ToChar(255) & mvarFileID)
       For ET = 1 To 50
@@ -295,16 +295,16 @@ Partial Friend Class vbPDF
       mvarRC4KeyLength = 10
       'Generate the Owner value
       For ET = 0 To 31
-        lPC(ET) = Convert.ToByte(Asc(UserPwd.Substring(ET, 1)))
+        lPC(ET) = Convert.ToByte(AscW(UserPwd.Substring(ET, 1)))
       Next
-      mvarOValue = System.Text.Encoding.Default.GetString(zzToRC4(zzVBLeft(zzMD5(OwnerPwd), 5), lPC, 0))
+      mvarOValue = Latin1.GetString(zzToRC4(zzVBLeft(zzMD5(OwnerPwd), 5), lPC, 0))
       mvarFileID = mvarDocProducer & LIBVERSION
       For ET = 0 To 31
-        lPC(ET) = Convert.ToByte(Asc(lPKey.Substring(ET, 1)))
+        lPC(ET) = Convert.ToByte(AscW(lPKey.Substring(ET, 1)))
       Next
 
       mvarEncryptionKey = zzVBLeft(zzMD5(UserPwd & mvarOValue & Convert.ToChar(tmp) & Convert.ToChar(255) & Convert.ToChar(255) & Convert.ToChar(255) & mvarFileID), 5)
-      mvarUValue = System.Text.Encoding.Default.GetString(zzToRC4((mvarEncryptionKey), lPC, 0))
+      mvarUValue = Latin1.GetString(zzToRC4((mvarEncryptionKey), lPC, 0))
 
     End If
     'Set the Permission value
