@@ -22,17 +22,25 @@ Public Class ArchivioTest
                               Dim voce As ListViewItem = a.ListaArchivio1.Items.Cast(Of ListViewItem)().First(Function(v) v.Text = codice)
                               Assert.Equal("Bianchi ", voce.SubItems(1).Text)
                               voce.Selected = True
-                              Assert.True(PixelDiversi(bianca, f.PictureBox1.Image, New Rectangle(150, 150, 940, 250)) > 0, "riga 25")
+                              Assert.True(PixelDiversi(bianca, f.PictureBox1.Image, New Rectangle(150, 150, 940, 250)) > 0)
                               voce.Selected = False
                               Assert.Equal(0, PixelDiversi(bianca, f.PictureBox1.Image, New Rectangle(0, 0, 1240, 1754)))
-                              Assert.False(a.Bapri.Enabled, "riga 28")
+                              Assert.False(a.Bapri.Enabled)
                               voce.Selected = True
                               a.Bapri.PerformClick()
                           End Sub)
                  f.Mapri.PerformClick()
                  Assert.StartsWith(codice & " ; Bianchi", f.STselezione.Text)
-                 Assert.False(f.ToolFile1.Enabled, "riga 34")
-                 Assert.True(f.ToolModifica1.Enabled, "riga 35")
+                 Assert.False(f.ToolFile1.Enabled)
+                 Assert.True(f.ToolModifica1.Enabled)
+                 f.Bchiudi.PerformClick()
+                 Rispondi(Sub(m)
+                              Dim a As Farchivio1 = m
+                              a.ListaArchivio1.Items(0).Selected = True
+                              a.Close()
+                          End Sub)
+                 f.Mapri.PerformClick()
+                 Assert.Equal(0, PixelDiversi(bianca, f.PictureBox1.Image, New Rectangle(0, 0, 1240, 1754)))
                  Rispondi(Sub(m)
                               Dim a As Farchivio1 = m
                               a.ListaArchivio1.Items.Cast(Of ListViewItem)().First(Function(v) v.Text = codice).Selected = True
@@ -42,8 +50,8 @@ Public Class ArchivioTest
                               a.Close()
                           End Sub)
                  f.Mapri.PerformClick()
-                 Assert.False(File.Exists(primo), "riga 45")
-                 Assert.True(File.Exists(PercoArch & "altro.xml"), "riga 46")
+                 Assert.False(File.Exists(primo))
+                 Assert.True(File.Exists(PercoArch & "altro.xml"))
              End Sub)
     End Sub
 

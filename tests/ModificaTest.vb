@@ -14,8 +14,8 @@ Public Class ModificaTest
                               d.Tcognome.Text = "Verdi"
                               d.Rfemminile.Checked = True
                               d.Bdichiarazione.PerformClick()
-                              Assert.True(d.GRdichiarazione.Visible, "riga 17")
-                              Assert.False(d.GRdichiarante.Visible, "riga 18")
+                              Assert.True(d.GRdichiarazione.Visible)
+                              Assert.False(d.GRdichiarante.Visible)
                               d.Tdichiarazione.Text = "di essere nata in Italia"
                               d.Bapplica.PerformClick()
                               d.Tnome.Text = "Anna"
@@ -26,7 +26,7 @@ Public Class ModificaTest
                               d.Close()
                           End Sub)
                  f.Bmodifica.PerformClick()
-                 Assert.True(rimasta, "riga 29")
+                 Assert.True(rimasta)
                  Dim xml As String = File.ReadAllText(FileXml)
                  Assert.Contains("<cognome>Verdi</cognome>", xml)
                  Assert.Contains("<sesso>F</sesso>", xml)
@@ -34,13 +34,13 @@ Public Class ModificaTest
                  Assert.DoesNotContain("Anna", xml)
                  Assert.Contains("Verdi", f.STselezione.Text)
                  Dim testo As New Rectangle(150, 150, 940, 250)
-                 Assert.True(PixelDiversi(bianca, f.PictureBox1.Image, testo) > 100, "riga 37")
+                 Assert.True(PixelDiversi(bianca, f.PictureBox1.Image, testo) > 100)
                  Assert.Equal(0, PixelDiversi(bianca, f.PictureBox1.Image, New Rectangle(0, 0, 140, 1754)))
                  f.Bchiudi.PerformClick()
                  Assert.Equal(0, PixelDiversi(bianca, f.PictureBox1.Image, New Rectangle(0, 0, 1240, 1754)))
                  Assert.Equal("", f.STselezione.Text)
-                 Assert.True(f.ToolFile1.Enabled, "riga 42")
-                 Assert.False(f.ToolModifica1.Enabled, "riga 43")
+                 Assert.True(f.ToolFile1.Enabled)
+                 Assert.False(f.ToolModifica1.Enabled)
              End Sub)
     End Sub
 
