@@ -11,7 +11,7 @@ Partial Friend Class vbPDF
   Private mvarLineWidth As Single 'Line width in points
   Private aPAGE As New List(Of PageData) 'Pages in the order they were made
   Private aIMAGE As New List(Of ImageData) 'Image XObjects
-  Private aFONTKEY As New List(Of String) 'Family/style/encoding of each font slot
+  Private aFONTKEY As New List(Of String) From {""} 'Family/style/encoding of each font slot
   Private Shared ReadOnly Latin1 As Encoding = Encoding.GetEncoding(28591) 'Chars 0-255 as bytes
 
   Private Class PageData
