@@ -214,13 +214,7 @@ Partial Friend Class vbPDF
 
   Public Sub OpenDoc()
     'Opens the written file in the desktop's viewer
-    'Mono's shell execute does not reach the desktop's opener, so on Linux xdg-open is called by name
-    Dim doc As String = mvarFileName.Replace("\"c, Path.DirectorySeparatorChar)
-    If Environment.OSVersion.Platform = PlatformID.Unix Then
-      Process.Start("xdg-open", Chr(34) & doc & Chr(34))
-    Else
-      Process.Start(doc)
-    End If
+    ApriConIlDesktop(mvarFileName.Replace("\"c, Path.DirectorySeparatorChar))
   End Sub
 #End Region
 
