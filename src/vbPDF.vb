@@ -121,16 +121,16 @@ Partial Friend Class vbPDF
         mvarPageWidth = 1192
         mvarPageHeight = 842
       Case pdfPaperSize.pdfA4
-        mvarPageWidth = 595
+        mvarPageWidth = 596
         mvarPageHeight = 842
       Case pdfPaperSize.pdfA4R
         mvarPageWidth = 842
-        mvarPageHeight = 595
+        mvarPageHeight = 596
       Case pdfPaperSize.pdfA5
         mvarPageWidth = 421
-        mvarPageHeight = 595
+        mvarPageHeight = 596
       Case pdfPaperSize.pdfA5R
-        mvarPageWidth = 595
+        mvarPageWidth = 596
         mvarPageHeight = 421
       Case pdfPaperSize.pdfA6
         mvarPageWidth = 298

@@ -19,7 +19,7 @@ Public Class PdfTest
         Dim testo As String = File.ReadAllText(pdf, Text.Encoding.GetEncoding(28591))
         Assert.StartsWith("%PDF-1.", testo)
         Assert.Equal(1, Regex.Matches(testo, "/Type /Page\b").Count)
-        Assert.Contains("/MediaBox [0 0 595 842]", testo)
+        Assert.Contains("/MediaBox [0 0 596 842]", testo)
         Assert.Contains("/Width 1240 /Height 1754", testo)
         Assert.Contains("/Filter /DCTDecode", testo)
         ' every offset of the cross-reference table points at its object
