@@ -304,10 +304,9 @@ Module FileDati1
                         Fmodifica1.Tdichiarazione.Text = DataXml.Tables("dichiarazione").Rows(0).Item("testo1")
 
                         Dim lvt As ListViewItem
-                        ' Takes the 15 characters after the folder path, which is the timestamp
-                        ' code built by AssegnaCodiceFileXML. This only lines up when PercoArch
-                        ' matches the prefix of the paths returned by GetFiles.
-                        lvt = New ListViewItem(Mid(suc(I), Len(PercoArch) + 1, 15))
+                        ' The code is the file name without ".xml": for the program's own files,
+                        ' the timestamp code built by AssegnaCodiceFileXML.
+                        lvt = New ListViewItem(System.IO.Path.GetFileNameWithoutExtension(suc(I)))
                         lvt.SubItems.Add(Fmodifica1.Tcognome.Text & " " & Fmodifica1.Tnome.Text)
                         lvt.SubItems.Add(Fmodifica1.Tdichiarazione.Text)
                         Farchivio1.ListaArchivio1.Items.Add(lvt)
@@ -511,6 +510,10 @@ Module FileDati1
 
         For i As Integer = 1 To 13
             ' cerca di sostituire i caratteri in codice Only ASCII
+            ' Backslashes and braces are escaped first, before the control words below add their own.
+            paramXml(i) = Replace(paramXml(i), "\", "\\")
+            paramXml(i) = Replace(paramXml(i), "{", "\{")
+            paramXml(i) = Replace(paramXml(i), "}", "\}")
             paramXml(i) = Replace(paramXml(i), "à", "\'e0")
             paramXml(i) = Replace(paramXml(i), "è", "\'e8")
             paramXml(i) = Replace(paramXml(i), "é", "\'e9")

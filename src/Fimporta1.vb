@@ -53,8 +53,7 @@ Public Class Fimporta1
             ListaArchivio2.Items.Item(it).EnsureVisible()
 
             DbSelezione2 = ListaArchivio2.Items(it).SubItems(0).Text
-            ' The path is rebuilt from the list code. It finds the file only when the name before
-            ' ".xml" fits in the 15 characters that costruiscielenco2 keeps.
+            ' The path is rebuilt from the list code, the file name without ".xml".
             FileXml2 = PercoArch & DbSelezione2 & ".xml"
             leggiDataXml2()
             Me.Besporta.Enabled = True
@@ -206,9 +205,8 @@ Public Class Fimporta1
 
                     Dim LViete2 As Windows.Forms.ListViewItem
 
-                    ' Mid keeps at most 15 characters after the folder prefix. With a PercoArch of
-                    ' 10 characters it starts at character 11, so a longer name is cut.
-                    LViete2 = New Windows.Forms.ListViewItem(Mid(suc2(ind2), Len(PercoArch) + 1, 15))
+                    ' The code is the file name without ".xml", whatever its length.
+                    LViete2 = New Windows.Forms.ListViewItem(System.IO.Path.GetFileNameWithoutExtension(suc2(ind2)))
                     LViete2.SubItems.Add(Tcognome.Text & " " & Tnome.Text)
                     LViete2.SubItems.Add(Tdichiarazione.Text)
 

@@ -102,13 +102,16 @@ Public Class Favvio1
 
     ''' <summary>
     ''' Size and location are stored on every close, whichever zoom is active, so the next start
-    ''' takes the saved-size branch.
+    ''' takes the saved-size branch. A minimized window stores its normal bounds, not the
+    ''' minimized ones.
     ''' </summary>
     Private Sub Favvio1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        XdimFormAvvio = Size.Width
-        YdimFormAvvio = Size.Height
-        XlocFormAvvio = Location.X
-        YlocFormAvvio = Location.Y
+        Dim finestra As Rectangle = Bounds
+        If WindowState = FormWindowState.Minimized Then finestra = RestoreBounds
+        XdimFormAvvio = finestra.Width
+        YdimFormAvvio = finestra.Height
+        XlocFormAvvio = finestra.X
+        YlocFormAvvio = finestra.Y
         FileDati1.salvaFileIni()
     End Sub
 

@@ -396,7 +396,7 @@ Partial Friend Class vbPDF
       aPAGEINDEX(FirstPage) = aPAGEINDEX(SecondPage)
       aPAGEINDEX(SecondPage) = tmp
       'Adjust bookmark and link pages
-      If mvarLINKCount > 1 Then
+      If mvarLINKCount > 0 Then
         For i = 1 To mvarLINKCount
           If aLINK(i).Page = FirstPage Then
             aLINK(i).Page = SecondPage
@@ -405,7 +405,7 @@ Partial Friend Class vbPDF
           End If
         Next i
       End If
-      If mvarBMCount > 1 Then
+      If mvarBMCount > 0 Then
         For i = 1 To mvarBMCount
           If aBOOKMARK(i).Page = FirstPage Then
             aBOOKMARK(i).Page = SecondPage

@@ -13,12 +13,13 @@ Public Class ArchivioTest
                  Threading.Thread.Sleep(5)
                  ApriNuova(f)
                  File.WriteAllText(PercoArch & "altro.xml", "<?xml version=""1.0""?><x><y>1</y></x>")
+                 File.Copy(primo, PercoArch & "corto.xml")
                  f.Bchiudi.PerformClick()
                  Dim bianca As New Bitmap(f.PictureBox1.Image)
                  Dim codice As String = Path.GetFileNameWithoutExtension(primo)
                  Rispondi(Sub(m)
                               Dim a As Farchivio1 = m
-                              Assert.Equal(2, a.ListaArchivio1.Items.Count)
+                              Assert.Equal(3, a.ListaArchivio1.Items.Count)
                               Dim voce As ListViewItem = a.ListaArchivio1.Items.Cast(Of ListViewItem)().First(Function(v) v.Text = codice)
                               Assert.Equal("Bianchi ", voce.SubItems(1).Text)
                               voce.Selected = True
@@ -46,11 +47,15 @@ Public Class ArchivioTest
                               a.ListaArchivio1.Items.Cast(Of ListViewItem)().First(Function(v) v.Text = codice).Selected = True
                               Rispondi(Premi(DialogResult.Yes))
                               a.Belimina.PerformClick()
+                              a.ListaArchivio1.Items.Cast(Of ListViewItem)().First(Function(v) v.Text = "corto").Selected = True
+                              Rispondi(Premi(DialogResult.Yes))
+                              a.Belimina.PerformClick()
                               Assert.Equal(1, a.ListaArchivio1.Items.Count)
                               a.Close()
                           End Sub)
                  f.Mapri.PerformClick()
                  Assert.False(File.Exists(primo))
+                 Assert.False(File.Exists(PercoArch & "corto.xml"))
                  Assert.True(File.Exists(PercoArch & "altro.xml"))
              End Sub)
     End Sub

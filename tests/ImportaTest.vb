@@ -12,7 +12,8 @@ Public Class ImportaTest
                  modifica.Tdichiarazione.Text = "testo importato"
                  modifica.Tdatadichiarazione.Value = New Date(2020, 2, 1)
                  salvaDataXml()
-                 Dim fonte As String = Path.GetFileNameWithoutExtension(FileXml)
+                 Dim fonte As String = "corto"
+                 File.Copy(FileXml, PercoArch & "corto.xml")
                  Threading.Thread.Sleep(5)
                  ApriNuova(f)
                  Dim aperta As String = FileXml
