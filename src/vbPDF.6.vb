@@ -345,18 +345,6 @@ Partial Friend Class vbPDF
 #End Region
 
 #Region "Protection"
-  Private Function zzVBLeft(ByVal Text As String, ByVal Length As Integer) As String
-    Return Microsoft.VisualBasic.Left(Text, Length)
-  End Function
-
-  Private Function zzVBRight(ByVal Text As String, ByVal Length As Integer) As String
-    Return Microsoft.VisualBasic.Right(Text, Length)
-  End Function
-
-  Private Function zzVBMid(ByVal Text As String, ByVal Start As Integer, ByVal Length As Integer) As String
-    Return Mid(Text, Start, Length)
-  End Function
-
   Private Function zzMD5(ByVal Text As String) As String
     'The 16 byte digest as characters 0-255
     Using md As Security.Cryptography.MD5 = Security.Cryptography.MD5.Create()

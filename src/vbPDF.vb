@@ -240,8 +240,8 @@ Partial Friend Class vbPDF
 
     mvarEncryption = True
 
-    UserPwd = zzVBLeft((UserPwd & lPKey), 32)
-    OwnerPwd = zzVBLeft((OwnerPwd & lPKey), 32)
+    UserPwd = Left(UserPwd & lPKey, 32)
+    OwnerPwd = Left(OwnerPwd & lPKey, 32)
 
     If (Mode And pdfProtectionMode.pdfRC4_128bit) <> 0 Then
 
@@ -256,12 +256,12 @@ Partial Friend Class vbPDF
       For ET = 1 To 50
         lMD5 = zzMD5(lMD5)
       Next
-      lNky = zzVBLeft(lMD5, 16)
+      lNky = Left(lMD5, 16)
       bPc = zzToRC4(lNky, Latin1.GetBytes(UserPwd), 0)
       For ET = 1 To 19
         lpd = String.Empty
         For i = 1 To 16
-          lpd = lpd & Convert.ToChar(AscW(zzVBMid(lNky, i, 1)) Xor ET)
+          lpd = lpd & Convert.ToChar(AscW(Mid(lNky, i, 1)) Xor ET)
         Next i
         bPc = zzToRC4(lpd, bPc, 0)
       Next ET
@@ -271,8 +271,8 @@ Partial Friend Class vbPDF
       For ET = 1 To 50
         lMD5 = zzMD5(lMD5)
       Next
-      lNky = zzVBLeft(lMD5, 16)
-      lMD5 = zzVBLeft(zzMD5(lPKey & mvarFileID), 16)
+      lNky = Left(lMD5, 16)
+      lMD5 = Left(zzMD5(lPKey & mvarFileID), 16)
       bPc = zzToRC4(lNky, Latin1.GetBytes(lMD5), 0)
       For ET = 1 To 19
         lpd = String.Empty
@@ -281,13 +281,13 @@ Partial Friend Class vbPDF
         Next i
         bPc = zzToRC4(lpd, bPc, 0)
       Next ET
-      mvarUValue = zzVBLeft(Latin1.GetString(bPc) & String.Empty.PadLeft(16), 32)
+      mvarUValue = Left(Latin1.GetString(bPc) & String.Empty.PadLeft(16), 32)
       'Set The Encryption Key
       mvarEncryptionKey = zzMD5(UserPwd & mvarOValue & Convert.ToChar(lUkey) & Convert.ToChar(d2) & Convert.ToChar(255) & Convert.ToChar(255) & mvarFileID)
       For ET = 1 To 50
         mvarEncryptionKey = zzMD5(mvarEncryptionKey)
       Next
-      mvarEncryptionKey = zzVBLeft(mvarEncryptionKey, 16)
+      mvarEncryptionKey = Left(mvarEncryptionKey, 16)
 
     Else
 
@@ -297,14 +297,14 @@ Partial Friend Class vbPDF
       For ET = 0 To 31
         lPC(ET) = Convert.ToByte(AscW(UserPwd.Substring(ET, 1)))
       Next
-      mvarOValue = Latin1.GetString(zzToRC4(zzVBLeft(zzMD5(OwnerPwd), 5), lPC, 0))
+      mvarOValue = Latin1.GetString(zzToRC4(Left(zzMD5(OwnerPwd), 5), lPC, 0))
       mvarFileID = mvarDocProducer & LIBVERSION
       For ET = 0 To 31
         lPC(ET) = Convert.ToByte(AscW(lPKey.Substring(ET, 1)))
       Next
 
-      mvarEncryptionKey = zzVBLeft(zzMD5(UserPwd & mvarOValue & Convert.ToChar(tmp) & Convert.ToChar(255) & Convert.ToChar(255) & Convert.ToChar(255) & mvarFileID), 5)
-      mvarUValue = Latin1.GetString(zzToRC4((mvarEncryptionKey), lPC, 0))
+      mvarEncryptionKey = Left(zzMD5(UserPwd & mvarOValue & Convert.ToChar(tmp) & Convert.ToChar(255) & Convert.ToChar(255) & Convert.ToChar(255) & mvarFileID), 5)
+      mvarUValue = Latin1.GetString(zzToRC4(mvarEncryptionKey, lPC, 0))
 
     End If
     'Set the Permission value
@@ -525,12 +525,11 @@ Partial Friend Class vbPDF
     bKEY = String.Empty
     lId = String.Empty
     If ObjId = 0 Then ObjId = mvarIdObj
-    lId = zzVBRight("000000" & ObjId.ToString("x6").Trim, 6)
+    lId = Right("000000" & ObjId.ToString("x6").Trim, 6)
 
     bKEY = mvarEncryptionKey & Convert.ToChar(Convert.ToInt32(lId.Substring(4, 2), 16)) & Convert.ToChar(Convert.ToInt32(lId.Substring(2, 2), 16)) & Convert.ToChar(Convert.ToInt32(lId.Substring(0, 2), 16)) & Convert.ToChar(0) & Convert.ToChar(0)
 
-    Dim fmr As String = zzVBLeft(zzMD5(bKEY), mvarRC4KeyLength)
-    Return fmr
+    Return Left(zzMD5(bKEY), mvarRC4KeyLength)
 
   End Function
   Private Sub zzSpaceLoad()
