@@ -105,7 +105,7 @@ Partial Friend Class vbPDF
     Dim TagName As String
     Dim FontFamily As String
     Dim FontStyle As pdfFontStyle
-    Dim FontEnconding As pdfEncoding
+    Dim FontEncoding As pdfEncoding
     Dim FontSize As Single
     Dim FontColor As String
     Dim BackColor As String

@@ -359,7 +359,7 @@ Partial Friend Class vbPDF
       aSTAG(iStag).TagName = TagName
       aSTAG(iStag).FontFamily = FontFamily
       aSTAG(iStag).FontStyle = FontStyle
-      aSTAG(iStag).FontEnconding = Encoding
+      aSTAG(iStag).FontEncoding = Encoding
       aSTAG(iStag).FontSize = FontSize
       zzParseColor(FontColor, lRet)
       aSTAG(iStag).FontColor = FontColor
@@ -419,7 +419,7 @@ Partial Friend Class vbPDF
   End Sub
   Public Function TableCell(ByVal Row As Integer, ByVal Col As Integer, Optional ByVal RowSpan As Integer = 1, Optional ByVal ColSpan As Integer = 1, Optional ByVal Options As pdfDrawOptions = pdfDrawOptions.pdfInvisible) As Single()
 
-    Dim i As Integer, ColWidth, RowTop, RowHeight, CellWidth, CellHeight As Single
+    Dim i As Integer, CellLeft, CellTop, CellWidth, CellHeight As Single
     Dim iLast As Integer
     Dim iRow As Integer
     Dim aRet(3) As Single
@@ -444,15 +444,15 @@ Partial Friend Class vbPDF
       If ColSpan < 1 Then ColSpan = 1
       aTABLE(i).CurCellColSpan = ColSpan
       'Determine cell size
-      RowTop = aTABLE(i).ColsLeft(aTABLE(i).CurCellCol - 1)
-      ColWidth = aTABLE(i).RowsTop(aTABLE(i).CurCellRow - 1)
+      CellLeft = aTABLE(i).ColsLeft(aTABLE(i).CurCellCol - 1)
+      CellTop = aTABLE(i).RowsTop(aTABLE(i).CurCellRow - 1)
       CellWidth = aTABLE(i).ColsLeft(aTABLE(i).CurCellCol + aTABLE(i).CurCellColSpan - 1) - aTABLE(i).ColsLeft(aTABLE(i).CurCellCol - 1)
       CellHeight = aTABLE(i).RowsTop(aTABLE(i).CurCellRow + aTABLE(i).CurCellRowSpan - 1) - aTABLE(i).RowsTop(aTABLE(i).CurCellRow - 1)
       'Draw cell
-      Me.DrawRect(RowTop, ColWidth, CellWidth, CellHeight, Options, pdfBorder.pdfBorderAll, 0)
+      Me.DrawRect(CellLeft, CellTop, CellWidth, CellHeight, Options, pdfBorder.pdfBorderAll, 0)
       'Store cell data in the array
-      aRet(0) = RowTop
-      aRet(1) = ColWidth
+      aRet(0) = CellLeft
+      aRet(1) = CellTop
       aRet(2) = CellWidth
       aRet(3) = CellHeight
     End If
@@ -532,7 +532,7 @@ Partial Friend Class vbPDF
     Return Left(zzMD5(bKEY), mvarRC4KeyLength)
 
   End Function
-  Private Sub zzSpaceLoad()
+  Private Sub zzRestoreGraphicState()
 
     'Ripristina impostazioni grafiche
     Dim i As Integer
