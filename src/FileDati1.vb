@@ -306,7 +306,7 @@ Module FileDati1
                         Dim lvt As ListViewItem
                         ' The code is the file name without ".xml": for the program's own files,
                         ' the timestamp code built by AssegnaCodiceFileXML.
-                        lvt = New ListViewItem(System.IO.Path.GetFileNameWithoutExtension(suc(I)))
+                        lvt = New ListViewItem(Path.GetFileNameWithoutExtension(suc(I)))
                         lvt.SubItems.Add(Fmodifica1.Tcognome.Text & " " & Fmodifica1.Tnome.Text)
                         lvt.SubItems.Add(Fmodifica1.Tdichiarazione.Text)
                         Farchivio1.ListaArchivio1.Items.Add(lvt)

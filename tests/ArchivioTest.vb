@@ -1,4 +1,4 @@
-' Job 4: the archive window.
+' The archive window.
 Public Class ArchivioTest
 
     <Fact>

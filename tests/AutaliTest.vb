@@ -1,4 +1,4 @@
-' Job 8: importing a person from an AuTali case (stubs/AuTali stands in for AuTali's folder).
+' Importing a person from an AuTali case (stubs/AuTali stands in for AuTali's folder).
 Public Class AutaliTest
 
     <Fact>

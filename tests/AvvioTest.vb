@@ -1,4 +1,4 @@
-' Jobs 1 and 2: the start, and the window's size and place kept across starts.
+' The start, and the window's size and place kept across starts.
 Public Class AvvioTest
 
     <Fact>

@@ -1,4 +1,4 @@
-' Job 6: the declaration's font, chosen in the font dialog.
+' The declaration's font, chosen in the font dialog.
 Public Class FontTest
 
     <Fact>

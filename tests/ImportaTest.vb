@@ -1,4 +1,4 @@
-' Job 7: importing a group of fields from another declaration of the archive.
+' Importing a group of fields from another declaration of the archive.
 Public Class ImportaTest
 
     <Fact>

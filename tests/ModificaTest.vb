@@ -1,4 +1,4 @@
-' Jobs 5 and 13 with the preview: Applica writes the declaration and draws it, Chiudi clears it.
+' The edit window and Chiudi, with the preview: Applica writes the declaration and draws it, Chiudi clears it.
 Public Class ModificaTest
 
     <Fact>

@@ -1,4 +1,4 @@
-' Job 3: a new declaration.
+' A new declaration.
 Public Class NuovoTest
 
     <Fact>

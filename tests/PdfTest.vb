@@ -1,6 +1,6 @@
 Imports System.Text.RegularExpressions
 
-' Job 10: the preview page exported to PDF through vbPDF.
+' The preview page exported to PDF through vbPDF.
 Public Class PdfTest
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.Drawing.Printing
 Imports System.Text.RegularExpressions
 
-' Jobs 11 and 12: the RTF file from the template, and the printed page.
+' The RTF file from the template, and the printed page.
 Public Class StampaTest
 
     <Fact>

@@ -1,4 +1,4 @@
-' Jobs 9, 14 and 15: zoom, Info and Help.
+' Zoom, Info and Help.
 Public Class VistaTest
 
     <Fact>
