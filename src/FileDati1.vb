@@ -144,9 +144,6 @@ Module FileDati1
         '########## apre un file di testo per scriverci le opzioni attuali ######
         '########################################################################
         '
-        Dim nome As String
-        ' definisce "nome" come carattere
-
         '################# apre il file solo per scrittura
         '
         FileOpen(1, FileIni, OpenMode.Output)
