@@ -44,12 +44,11 @@ Public Class ArchivioTest
                  Assert.Equal(0, PixelDiversi(bianca, f.PictureBox1.Image, New Rectangle(0, 0, 1240, 1754)))
                  Rispondi(Sub(m)
                               Dim a As Farchivio1 = m
-                              a.ListaArchivio1.Items.Cast(Of ListViewItem)().First(Function(v) v.Text = codice).Selected = True
-                              Rispondi(Premi(DialogResult.Yes))
-                              a.Belimina.PerformClick()
-                              a.ListaArchivio1.Items.Cast(Of ListViewItem)().First(Function(v) v.Text = "corto").Selected = True
-                              Rispondi(Premi(DialogResult.Yes))
-                              a.Belimina.PerformClick()
+                              For Each nome As String In {codice, "corto"}
+                                  a.ListaArchivio1.Items.Cast(Of ListViewItem)().First(Function(v) v.Text = nome).Selected = True
+                                  Rispondi(Premi(DialogResult.Yes))
+                                  a.Belimina.PerformClick()
+                              Next
                               Assert.Equal(1, a.ListaArchivio1.Items.Count)
                               a.Close()
                           End Sub)

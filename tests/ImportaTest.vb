@@ -13,7 +13,7 @@ Public Class ImportaTest
                  modifica.Tdatadichiarazione.Value = New Date(2020, 2, 1)
                  salvaDataXml()
                  Dim fonte As String = "corto"
-                 File.Copy(FileXml, PercoArch & "corto.xml")
+                 File.Copy(FileXml, PercoArch & fonte & ".xml")
                  Threading.Thread.Sleep(5)
                  ApriNuova(f)
                  Dim aperta As String = FileXml
